@@ -11,6 +11,7 @@ public sealed class MasterMindFormTests : IDisposable
 {
     private const int Boven = 35;
     private static readonly Color Leeg = Color.Silver, Keret = Color.Brown;
+    private readonly Gui.Guard guard = new();
     private readonly MasterMind.MasterMindForm form = new();
 
     public MasterMindFormTests()
@@ -19,7 +20,11 @@ public sealed class MasterMindFormTests : IDisposable
         Gui.Settle();
     }
 
-    public void Dispose() => form.Dispose();
+    public void Dispose()
+    {
+        form.Dispose();
+        guard.Dispose();
+    }
 
     private static int Statisch(string naam) =>
         (int)typeof(MasterMind.MasterMindForm).GetField(naam, BindingFlags.NonPublic | BindingFlags.Static)!.GetValue(null)!;

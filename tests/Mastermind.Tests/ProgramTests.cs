@@ -7,9 +7,13 @@ namespace Mastermind.Tests;
 
 /// <summary>The jobs that go through Program.Main: the start, the settings, the tile sheet and the
 /// safety net.</summary>
-public sealed class ProgramTests
+public sealed class ProgramTests : IDisposable
 {
+    private readonly Gui.Guard guard = new();
+
     public ProgramTests() => Setup.Herstel();
+
+    public void Dispose() => guard.Dispose();
 
     private static void Main(params string[] args) =>
         typeof(Program).GetMethod("Main", BindingFlags.NonPublic | BindingFlags.Static)!.Invoke(null, new object[] { args });

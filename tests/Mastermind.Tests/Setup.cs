@@ -15,8 +15,8 @@ namespace Mastermind.Tests
     internal static class Setup
     {
         /// <summary>Instellingen keeps its file in the user's application data folder, which Mono
-        /// takes from XDG_CONFIG_HOME: a folder of the tests' own, set before the class is first used.</summary>
-        public static readonly string Map = Path.Combine(Path.GetTempPath(), "mastermind-tests-" + Guid.NewGuid().ToString("N"));
+        /// takes from XDG_CONFIG_HOME: a folder beside the tests, set before the class is first used.</summary>
+        public static readonly string Map = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "appdata");
 
         public static string Bestand => Path.Combine(Map, "Mastermind", "instellingen.txt");
 

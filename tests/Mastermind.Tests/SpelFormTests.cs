@@ -7,6 +7,7 @@ namespace Mastermind.Tests;
 /// the window opened as Program.Main opens it.</summary>
 public sealed class SpelFormTests : IDisposable
 {
+    private readonly Gui.Guard guard = new();
     private readonly SpelForm form;
     private readonly BordPaneel bord;
 
@@ -21,7 +22,11 @@ public sealed class SpelFormTests : IDisposable
         bord = form.Controls.OfType<BordPaneel>().Single();
     }
 
-    public void Dispose() => form.Dispose();
+    public void Dispose()
+    {
+        form.Dispose();
+        guard.Dispose();
+    }
 
     private int S => bord.Schaal;
 
