@@ -69,8 +69,9 @@ public sealed class MasterMindFormTests : IDisposable
 
     private static void Szin(Color varott, Color kapott) => Assert.Equal(varott.ToArgb(), kapott.ToArgb());
 
-    private string[] Jelek(Bitmap kep, int sor, int lukdb = 4) =>
-        Enumerable.Range(lukdb + 1, lukdb).Select(o => Kozep(kep, Luk(sor, o)).ToArgb() switch
+    /// <summary>The four marks of a row, in the holes after the gap.</summary>
+    private string[] Jelek(Bitmap kep, int sor) =>
+        Enumerable.Range(5, 4).Select(o => Kozep(kep, Luk(sor, o)).ToArgb() switch
         {
             var c when c == Color.Black.ToArgb() => "fekete",
             var c when c == Color.White.ToArgb() => "feher",
