@@ -67,7 +67,6 @@ namespace MasterMind
             this.numericUpDownSzinszam.Name = "numericUpDownSzinszam";
             this.numericUpDownSzinszam.Size = new System.Drawing.Size(52, 26);
             this.numericUpDownSzinszam.TabIndex = 1;
-            this.numericUpDownSzinszam.TextAlign = System.Windows.Forms.HorizontalAlignment.Right;
             this.numericUpDownSzinszam.Value = new decimal(new int[] {
             4,
             0,
@@ -112,7 +111,6 @@ namespace MasterMind
             this.numericUpDownLukszam.Name = "numericUpDownLukszam";
             this.numericUpDownLukszam.Size = new System.Drawing.Size(52, 26);
             this.numericUpDownLukszam.TabIndex = 4;
-            this.numericUpDownLukszam.TextAlign = System.Windows.Forms.HorizontalAlignment.Right;
             this.numericUpDownLukszam.Value = new decimal(new int[] {
             4,
             0,
@@ -136,7 +134,6 @@ namespace MasterMind
             this.numericUpDownKitalaloSorokSzama.Name = "numericUpDownKitalaloSorokSzama";
             this.numericUpDownKitalaloSorokSzama.Size = new System.Drawing.Size(52, 26);
             this.numericUpDownKitalaloSorokSzama.TabIndex = 5;
-            this.numericUpDownKitalaloSorokSzama.TextAlign = System.Windows.Forms.HorizontalAlignment.Right;
             this.numericUpDownKitalaloSorokSzama.Value = new decimal(new int[] {
             5,
             0,
