@@ -347,10 +347,10 @@ namespace MasterMind
             int helyen = 0;
             int nemhajoHelyen = 0;
             i = 0;
-            // The secret holds distinct colours, so each guess colour matches at most one secret
-            // position. A hole then adds to at most one of the two counts, and helyen +
-            // nemhajoHelyen never exceeds lukdb. For example, secret 0,1,2,3 and guess 1,0,2,5
-            // give helyen 1 and nemhajoHelyen 2.
+            // The secret holds distinct colours, so each secret position adds to at most one of
+            // the two counts: to helyen when the guess has its colour there, else to nemhajoHelyen
+            // when the guess has it elsewhere. For example, secret 0,1,2,3 and guess 1,0,2,5 give
+            // helyen 1 and nemhajoHelyen 2, and guess 0,0,0,5 gives helyen 1 and nemhajoHelyen 0.
             for (; i < lukdb; i++)
             {
                 //Ha itt van azonos
@@ -361,7 +361,7 @@ namespace MasterMind
                 //Egyezés keresése más helyen
                 for (int j = 0; j < lukdb; j++)
                 {
-                    if (i != j && kitalalo[i] == feladat[j])
+                    if (i != j && kitalalo[i] != feladat[i] && kitalalo[j] == feladat[i])
                     {
                         nemhajoHelyen++;
                         //Egy egyezés elég

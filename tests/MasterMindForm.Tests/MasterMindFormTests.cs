@@ -128,13 +128,19 @@ public sealed class MasterMindFormTests : IDisposable
         using (var kep = Kep())
             Assert.Equal(new[] { "fekete", "feher", "feher", "" }, Jelek(kep, 9));
 
-        Tesz(8, f);
+        // A colour repeated in the guess counts once: black where it stands, no white besides.
+        Tesz(8, f[0], f[0], f[0], f[0]);
+        Gomb("buttonErtekelj").PerformClick();
+        using (var kep = Kep())
+            Assert.Equal(new[] { "fekete", "", "", "" }, Jelek(kep, 8));
+
+        Tesz(7, f);
         var uzenetek = Gui.WithDialogs(() => Gomb("buttonErtekelj").PerformClick(), u => Gui.Press(u, "OK"));
         Assert.Equal(new[] { ": NYERTÉL!" }, uzenetek);
         using (var kep = Kep())
         {
             Assert.Equal(new[] { "", "", "", "" }, Jelek(kep, 9));
-            Szin(Leeg, Kozep(kep, Luk(8, 0)));
+            Szin(Leeg, Kozep(kep, Luk(7, 0)));
             Szin(Color.Black, Kozep(kep, Luk(9, 4)));
         }
     }
