@@ -81,6 +81,12 @@ Public Class Mastermind
                 Me.Controls.Item("button" & aantal).Enabled = False
             Next aantal
 
+            ' The tenth row was the last: the game is over and the code is shown.
+            If buurten = 10 Then
+                Me.Height = 591
+                Exit Sub
+            End If
+
             'enable & vis new options
             For aantal = rij + 4 To rij + 7
                 Me.Controls.Item("button" & aantal).Visible = True
@@ -127,10 +133,11 @@ Public Class Mastermind
     End Sub
 
     ''' <summary>
-    ''' Activated is raised each time the form regains focus, so every return to the window starts a
-    ''' new game.
+    ''' Activated is raised each time the form regains focus; only the first time, before a code is
+    ''' drawn, does it start a game, so a return to the window keeps the game.
     ''' </summary>
     Private Sub Mastermind_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
+        If buurten > 0 Then Exit Sub
         NewGame()
         GO.PerformClick()
     End Sub

@@ -9,7 +9,11 @@ Public NotInheritable Class MastermindTests
 
     Public Sub New()
         venster.Show()
-        ' A window manager activates the window it shows; Xvfb runs none, so the test raises it.
+        Activeer()
+    End Sub
+
+    ''' <summary>A window manager activates the window it shows; Xvfb runs none, so the test raises it.</summary>
+    Private Sub Activeer()
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(venster, New Object() {EventArgs.Empty})
         Application.DoEvents()
     End Sub
@@ -48,6 +52,13 @@ Public NotInheritable Class MastermindTests
         Assert.All(Enumerable.Range(1, 4), Sub(i) Assert.True(Knop("Button" & i).Visible AndAlso Knop("Button" & i).Enabled))
         Assert.False(Knop("Button5").Visible)
         Assert.True(venster.ClientSize.Height <= Knop("cmdC1").Top)
+
+        ' A return to the window keeps the game.
+        Dim c = Code()
+        Knop("Button1").PerformClick()
+        Activeer()
+        Assert.Equal(c, Code())
+        Assert.Equal("Blue", Knop("Button1").BackColor.Name)
     End Sub
 
     <Fact>
@@ -75,6 +86,20 @@ Public NotInheritable Class MastermindTests
         Assert.Equal({"Black", "Black", "Black", "Black"}, Lichten(2))
         Assert.Equal("Code Broken!", Knop("cmdNew").Text)
         Assert.True(venster.ClientSize.Height >= Knop("cmdC1").Bottom)
+    End Sub
+
+    <Fact>
+    Public Sub TheTenthRowEndsTheGameAndShowsTheCode()
+        Dim c = Code()
+        Dim vreemd = Enumerable.Range(0, 6).First(Function(k) Not c.Contains(k))
+        For rij = 1 To 10
+            Zet(rij, c(1), c(0), c(2), vreemd)
+            Knop("GO").PerformClick()
+        Next
+        Assert.Equal({"Black", "White", "White"}, Lichten(10))
+        Assert.False(Knop("Button37").Enabled OrElse Knop("Button41").Enabled)
+        Assert.True(venster.ClientSize.Height >= Knop("cmdC1").Bottom)
+        Knop("GO").PerformClick()
     End Sub
 
     <Fact>
