@@ -28,5 +28,12 @@ public sealed class PlaatjesTests : IDisposable
         var gelijk = Plaatjes.Bal(1, 3);
         Assert.Equal(new Size(90, 90), gelijk.Size);
         Assert.Equal((Rand, Rood), (gelijk.GetPixel(0, 0).ToArgb(), gelijk.GetPixel(1, 1).ToArgb()));
+
+        // A source between one tile and the target is enlarged to the target, not by the scale.
+        var bronnen = (Dictionary<string, Bitmap>)typeof(Plaatjes).GetField("Bronnen", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static)!.GetValue(null)!;
+        Plaatjes.Wijze = Tekenwijze.Getekend;
+        bronnen["Mastermind.Tekening.bal9.png"] = new Bitmap(60, 60);
+        try { Assert.Equal(new Size(90, 90), Plaatjes.Bal(9, 3).Size); }
+        finally { bronnen.Remove("Mastermind.Tekening.bal9.png"); }
     }
 }

@@ -19,6 +19,7 @@ public static class Instellingen
     /// <summary>Leest de instellingen; als het niet lukt, blijven de standaardwaarden gelden en is Fout gezet.</summary>
     public static void Lees()
     {
+        Fout = null;
         try
         {
             if (!File.Exists(Bestand)) return;
@@ -55,6 +56,7 @@ public static class Instellingen
     /// <summary>Schrijft de huidige stand weg; als het niet lukt, is Fout gezet.</summary>
     public static void Schrijf()
     {
+        Fout = null;
         try
         {
             // WriteAllLines does not create folders, so the folder is made first.

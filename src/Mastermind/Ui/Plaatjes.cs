@@ -50,7 +50,7 @@ namespace Mastermind.Ui
             Bitmap uit;
             // A source already at the target size is cached as is, so Geschaald and Bronnen then
             // share that bitmap. A larger source is averaged down, and a smaller one is enlarged
-            // in whole blocks.
+            // to the target size, in whole blocks when it is one tile in size.
             if (bron.Width == bD && bron.Height == hD) uit = bron;
             else if (bron.Width > bD) uit = Verkleind(bron, bD, hD);
             else uit = Blokjes(bron, schaal);
@@ -147,11 +147,11 @@ namespace Mastermind.Ui
 
         private static Bitmap Blokjes(Bitmap bron, int schaal)
         {
-            var uit = new Bitmap(bron.Width * schaal, bron.Height * schaal, PixelFormat.Format32bppPArgb);
+            var uit = new Bitmap(TegelBreed * schaal, TegelHoog * schaal, PixelFormat.Format32bppPArgb);
             using var g = Graphics.FromImage(uit);
             g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor;
-            // Half offset with nearest neighbour turns each source pixel into an exact
-            // schaal×schaal block, with no half-pixel shift at the edges.
+            // Half offset with nearest neighbour turns each pixel of a one-tile source into an
+            // exact schaal×schaal block, with no half-pixel shift at the edges.
             g.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.Half;
             g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.None;
             g.DrawImage(bron, 0, 0, uit.Width, uit.Height);
