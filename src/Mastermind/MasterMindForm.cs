@@ -361,7 +361,7 @@ namespace MasterMind
                 //Egyezés keresése más helyen
                 for (int j = 0; j < lukdb; j++)
                 {
-                    if (i != j && kitalalo[i] != feladat[i] && kitalalo[j] == feladat[i])
+                    if (kitalalo[i] != feladat[i] && kitalalo[j] == feladat[i])
                     {
                         nemhajoHelyen++;
                         //Egy egyezés elég
