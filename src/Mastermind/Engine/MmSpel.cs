@@ -139,9 +139,9 @@ public sealed partial class MmSpel
     public static void Tel(ReadOnlySpan<int> gok, ReadOnlySpan<int> geheim, out int posGoed, out int kleurGoed)
     {
         // Kleuren die niet op de goede plek staan, per kleur geteld in gok en geheim.
-        Span<int> resteljk = stackalloc int[AantalKleuren + 1];
+        Span<int> overigGok = stackalloc int[AantalKleuren + 1];
         // Index 0 (Leeg) is never counted. Size 10 lets colour 9 be used directly as an index.
-        Span<int> overig = stackalloc int[AantalKleuren + 1];
+        Span<int> overigGeheim = stackalloc int[AantalKleuren + 1];
         posGoed = 0;
         for (int k = 0; k < gok.Length; k++)
         {
@@ -150,8 +150,8 @@ public sealed partial class MmSpel
                 ++posGoed;
             else
             {
-                if (gok[k] != Leeg) resteljk[gok[k]]++;
-                if (geheim[k] != Leeg) overig[geheim[k]]++;
+                if (gok[k] != Leeg) overigGok[gok[k]]++;
+                if (geheim[k] != Leeg) overigGeheim[geheim[k]]++;
             }
         }
         kleurGoed = 0;
@@ -159,7 +159,7 @@ public sealed partial class MmSpel
         // 4 against secret 1 2 1 5 6 gives one in place. The leftover guess 1 2 3 4 and leftover
         // secret 2 1 5 6 share colours 1 and 2, giving 2.
         for (int c = 1; c <= AantalKleuren; c++)
-            kleurGoed += Math.Min(resteljk[c], overig[c]);
+            kleurGoed += Math.Min(overigGok[c], overigGeheim[c]);
     }
 
     /// <summary>

@@ -97,7 +97,7 @@ namespace Mastermind.Ui
             System.Runtime.InteropServices.Marshal.Copy(pixels.Scan0, staal, 0, staal.Length);
             // The stride is taken before UnlockBits, because the data object is no longer used
             // afterwards.
-            var schijf = pixels.Stride;
+            var bytesPerRegel = pixels.Stride;
             bron.UnlockBits(pixels);
 
             var uit = new Bitmap(breed, hoog, PixelFormat.Format32bppPArgb);
@@ -114,7 +114,7 @@ namespace Mastermind.Ui
                 {
                     var linksX = x * schaalX;
                     var rechtsX = (x + 1) * schaalX;
-                    double som = 0, som2 = 0, som3 = 0, totaal = 0;
+                    double rood = 0, groen = 0, blauw = 0, totaal = 0;
                     // The bronH and bronB bounds stop the rounded-up edge from reading past the
                     // source.
                     for (var bY = (int)System.Math.Floor(begin); bY < System.Math.Ceiling(einde) && bY < bronH; bY++)
@@ -123,16 +123,16 @@ namespace Mastermind.Ui
                         var bedekking = (System.Math.Min(einde, bY + 1) - System.Math.Max(begin, bY))
                                       * (System.Math.Min(rechtsX, bX + 1) - System.Math.Max(linksX, bX));
                         if (bedekking <= 0) continue;
-                        var i = bY * schijf + bX * 4;
+                        var i = bY * bytesPerRegel + bX * 4;
                         // In memory a 32bpp ARGB pixel is stored as B, G, R, A. Alpha is not read,
                         // so the result is opaque.
-                        som3 += staal[i] * bedekking;
-                        som2 += staal[i + 1] * bedekking;
-                        som += staal[i + 2] * bedekking;
+                        blauw += staal[i] * bedekking;
+                        groen += staal[i + 1] * bedekking;
+                        rood += staal[i + 2] * bedekking;
                         totaal += bedekking;
                     }
                     if (totaal > 0)
-                        uit.SetPixel(x, y, Color.FromArgb((int)System.Math.Round(som / totaal), (int)System.Math.Round(som2 / totaal), (int)System.Math.Round(som3 / totaal)));
+                        uit.SetPixel(x, y, Color.FromArgb((int)System.Math.Round(rood / totaal), (int)System.Math.Round(groen / totaal), (int)System.Math.Round(blauw / totaal)));
                 }
             }
             return uit;
