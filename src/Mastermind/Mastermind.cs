@@ -135,7 +135,7 @@ namespace Mastermind.Ui
                 k.TabStop = false;
                 Controls.Add(k);
             }
-            for (var p = 0; p < 5; p++)
+            for (var p = 0; p < MmSpel.MaxKolommen; p++)
             {
                 // The for-loop variable is shared by all iterations. Without this copy every
                 // button would use the final value 5.
@@ -179,8 +179,8 @@ namespace Mastermind.Ui
             var tb = TegelBreed * voorSchaal;
             var th = TegelHoog * voorSchaal;
             var m = 10 * voorSchaal;
-            var oplossingY = m + 17 * th + m;
-            return new Size(m + 5 * tb + m + 5 * tb + 2 * m + 124 * voorSchaal + m,
+            var oplossingY = m + MmSpel.MaxRegels * th + m;
+            return new Size(m + MmSpel.MaxKolommen * tb + m + MmSpel.MaxKolommen * tb + 2 * m + 124 * voorSchaal + m,
                 oplossingY + th + m);
         }
 
@@ -189,13 +189,13 @@ namespace Mastermind.Ui
         private int Marge => 10 * schaal;
         private int BordX => Marge;
         private int BordY => Marge;
-        private int PaalX => BordX + 5 * TB + Marge;
-        private int RechtsX => PaalX + 5 * TB + 2 * Marge;
+        private int PaalX => BordX + MmSpel.MaxKolommen * TB + Marge;
+        private int RechtsX => PaalX + MmSpel.MaxKolommen * TB + 2 * Marge;
         private int RechtsBreed => 124 * schaal;
         /// <summary>
         /// There are 17 guess rows. The solution row sits one margin below them.
         /// </summary>
-        private int OplossingY => BordY + 17 * TH + Marge;
+        private int OplossingY => BordY + MmSpel.MaxRegels * TH + Marge;
 
         public void NieuwSpel()
         {
@@ -250,7 +250,7 @@ namespace Mastermind.Ui
                 case >= Keys.D1 and <= Keys.D9: Spel.Invoeren((int)toets - (int)Keys.D0); break;
                 case >= Keys.NumPad1 and <= Keys.NumPad9: Spel.Invoeren((int)toets - (int)Keys.NumPad0); break;
                 case Keys.Left: Spel.Positie(Math.Max(0, Spel.PosInRegel - 1)); break;
-                case Keys.Right: Spel.Positie(Math.Min(4, Spel.PosInRegel + 1)); break;
+                case Keys.Right: Spel.Positie(Math.Min(MmSpel.MaxKolommen - 1, Spel.PosInRegel + 1)); break;
                 case Keys.Back: Spel.Terug(); break;
                 case Keys.Escape: Spel.Wissen(); break;
                 case Keys.Enter:
@@ -267,7 +267,7 @@ namespace Mastermind.Ui
         // ------------------------------------------------------------------ schermpjes
 
         private readonly Button knopNieuw = new(), knopGoed = new(), knopWissen = new(), knopOplossing = new();
-        private readonly Button[] knopPositie = new Button[5];
+        private readonly Button[] knopPositie = new Button[MmSpel.MaxKolommen];
 
         /// <summary>Schrijft de knoppen opnieuw, als de taal verwisselt.</summary>
         public void ZetTeksten()
@@ -328,7 +328,7 @@ namespace Mastermind.Ui
             // Five buttons with four gaps of 2·schaal. At scale 1 each is (124 − 8) / 5 = 23 wide.
             var knopB = (RechtsBreed - 4 * 2 * schaal) / 5;
             var knopH = 20 * schaal;
-            for (var p = 0; p < 5; p++)
+            for (var p = 0; p < MmSpel.MaxKolommen; p++)
             {
                 knopPositie[p].Font = tekstFont;
                 knopPositie[p].SetBounds(RechtsX + p * (knopB + 2 * schaal), y, knopB, knopH);
@@ -369,24 +369,24 @@ namespace Mastermind.Ui
             using (var grijs = new SolidBrush(Color.FromArgb(192, 192, 192)))
                 g.FillRectangle(grijs, RechtsX - Marge / 2, blokY - Marge / 2, RechtsBreed + Marge, grijsOnder - blokY);
 
-            for (var s = 0; s < 17; s++)
+            for (var s = 0; s < MmSpel.MaxRegels; s++)
             {
                 var y = BordY + s * TH;
-                for (var p = 0; p < 5; p++)
+                for (var p = 0; p < MmSpel.MaxKolommen; p++)
                     Plaatjes.Teken(g, Plaatjes.Bal(Spel[s, p], schaal), BordX + p * TB, y);
 
                 // Unscored rows show five empty pegs.
                 var pos = Spel.IsBeoordeeld(s) ? Spel.PosGoedVan(s) : 0;
                 var kleur = Spel.IsBeoordeeld(s) ? Spel.KleurGoedVan(s) : 0;
-                for (var p = 0; p < 5; p++)
+                for (var p = 0; p < MmSpel.MaxKolommen; p++)
                 {
                     // 0 groen, 1 rood, 2 leeg.
                     var soort = p < pos ? Plaatjes.PaalGroen : p < pos + kleur ? Plaatjes.PaalRood : Plaatjes.PaalLeeg;
                     Plaatjes.Teken(g, Plaatjes.Paal(soort, schaal), PaalX + p * TB, y);
                 }
             }
-            for (var p = 0; p < 5; p++)
-                Plaatjes.Teken(g, Plaatjes.Bal(Spel.OplossingZichtbaar ? Spel[17, p] : 0, schaal), BordX + p * TB, OplossingY);
+            for (var p = 0; p < MmSpel.MaxKolommen; p++)
+                Plaatjes.Teken(g, Plaatjes.Bal(Spel.OplossingZichtbaar ? Spel[MmSpel.MaxRegels, p] : MmSpel.Leeg, schaal), BordX + p * TB, OplossingY);
 
             // The current-row frame is drawn only during play.
             if (Spel.Stand == Stand.Bezig)
@@ -395,15 +395,15 @@ namespace Mastermind.Ui
                 using (var witte = new Pen(Color.White, schaal))
                 {
                     var y = BordY + Spel.Regel * TH;
-                    g.DrawRectangle(witte, BordX - schaal, y - schaal, 5 * TB + schaal, TH + schaal);
+                    g.DrawRectangle(witte, BordX - schaal, y - schaal, MmSpel.MaxKolommen * TB + schaal, TH + schaal);
                     // De aangewezen plaats, in geel.
-                    if (Spel.PosInRegel < 5)
+                    if (Spel.PosInRegel < MmSpel.MaxKolommen)
                         using (var geel = new Pen(Color.Yellow, 2 * schaal))
                             g.DrawRectangle(geel, BordX + Spel.PosInRegel * TB + schaal, y + schaal, TB - 2 * schaal, TH - 2 * schaal);
                 }
             }
 
-            for (var k = 1; k <= 9; k++)
+            for (var k = 1; k <= MmSpel.AantalKleuren; k++)
             {
                 var plaats = KleurPlaats(k);
                 Plaatjes.Teken(g, Plaatjes.Knop(k, schaal), plaats.X, plaats.Y);
@@ -418,7 +418,7 @@ namespace Mastermind.Ui
                 {
                     Stand.Gewonnen => Taal.GewonnenIn(Spel.GebruikteRegels),
                     Stand.Verloren => Taal.Verloren,
-                    _ => Taal.RegelVanTotaal(Spel.Regel + 1, 17) + "\n" + Taal.KiesEenKleur,
+                    _ => Taal.RegelVanTotaal(Spel.Regel + 1, MmSpel.MaxRegels) + "\n" + Taal.KiesEenKleur,
                 };
                 g.DrawString(regel, tekstFont!, wit, new RectangleF(RechtsX, tekstY, RechtsBreed, Height - tekstY));
             }
@@ -456,7 +456,7 @@ namespace Mastermind.Ui
             }
             if (Spel.Stand != Stand.Bezig) return;
             var y = BordY + Spel.Regel * TH;
-            if (e.Y >= y && e.Y < y + TH && e.X >= BordX && e.X < BordX + 5 * TB)
+            if (e.Y >= y && e.Y < y + TH && e.X >= BordX && e.X < BordX + MmSpel.MaxKolommen * TB)
             {
                 Spel.Positie((e.X - BordX) / TB);
                 Ververs();
@@ -490,7 +490,7 @@ namespace Mastermind.Ui
             // for each right position and "-" for each right colour.
             for (var r = 0; r < Spel.Regel; r++)
             {
-                for (var p = 0; p < 5; p++) sb.Append(Spel[r, p]);
+                for (var p = 0; p < MmSpel.MaxKolommen; p++) sb.Append(Spel[r, p]);
                 sb.Append("   ").Append(new string('+', Spel.PosGoedVan(r))).Append(new string('-', Spel.KleurGoedVan(r))).AppendLine();
             }
             return sb.ToString();

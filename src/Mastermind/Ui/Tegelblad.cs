@@ -1,3 +1,5 @@
+using Mastermind.Engine;
+
 namespace Mastermind.Ui;
 
 /// <summary>Schrijft alle tegels van de tekening naast elkaar in een png, om ze als
@@ -8,21 +10,21 @@ internal static class Tegelblad
     {
         // Tiles are square, 30 pixels per scale step. At scale 2 that is 60 by 60, and the 22
         // tiles make a sheet 1320 pixels wide.
-        int t = 30 * schaal, rij = 30 * schaal;
+        int breed = Plaatjes.TegelBreed * schaal, hoog = Plaatjes.TegelHoog * schaal;
         var bitmaps = new List<Bitmap>();
-        for (int cijfer = 0; cijfer <= 9; cijfer++) bitmaps.Add(Plaatjes.Bal(cijfer, schaal));
-        for (int kleur = 1; kleur <= 9; kleur++) bitmaps.Add(Plaatjes.Knop(kleur, schaal));
-        bitmaps.Add(Plaatjes.Paal(0, schaal));
-        bitmaps.Add(Plaatjes.Paal(1, schaal));
-        bitmaps.Add(Plaatjes.Paal(2, schaal));
+        for (int cijfer = 0; cijfer <= MmSpel.AantalKleuren; cijfer++) bitmaps.Add(Plaatjes.Bal(cijfer, schaal));
+        for (int kleur = 1; kleur <= MmSpel.AantalKleuren; kleur++) bitmaps.Add(Plaatjes.Knop(kleur, schaal));
+        bitmaps.Add(Plaatjes.Paal(Plaatjes.PaalGroen, schaal));
+        bitmaps.Add(Plaatjes.Paal(Plaatjes.PaalRood, schaal));
+        bitmaps.Add(Plaatjes.Paal(Plaatjes.PaalLeeg, schaal));
 
-        var blad = new Bitmap(bitmaps.Count * t, rij, System.Drawing.Imaging.PixelFormat.Format32bppArgb);
+        var blad = new Bitmap(bitmaps.Count * breed, hoog, System.Drawing.Imaging.PixelFormat.Format32bppArgb);
         try
         {
             using (var gr = Graphics.FromImage(blad))
-                for (int i = 0; i < bitmaps.Count; i++) Plaatjes.Teken(gr, bitmaps[i], i * t, 0);
+                for (int i = 0; i < bitmaps.Count; i++) Plaatjes.Teken(gr, bitmaps[i], i * breed, 0);
             blad.Save(pad, System.Drawing.Imaging.ImageFormat.Png);
-            Console.WriteLine($"{bitmaps.Count} vakjes van {t} bij {rij} in {pad}");
+            Console.WriteLine($"{bitmaps.Count} vakjes van {breed} bij {hoog} in {pad}");
         }
         finally { blad.Dispose(); }
     }
