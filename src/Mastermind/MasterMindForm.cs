@@ -42,13 +42,13 @@ namespace MasterMind
         //Ecsetek a lyukak kitöltéséhez
         private static SolidBrush feketeEcset = new SolidBrush(Color.Black); //helyes szín, helyes hely értékeléshez
         private static SolidBrush feherEcset = new SolidBrush(Color.White); //helyes szín, rossz hely értékeléshez
-        private static SolidBrush[] szinesEcsetek = new SolidBrush[10]; //tartja a szín ecseteket
+        private static SolidBrush[] szinesEcsetek = new SolidBrush[MAXSZINEK]; //tartja a szín ecseteket
 
         /// <summary>
         /// The index in this array is the colour number stored in szinSzama and feladat, so its
         /// length must stay MAXSZINEK.
         /// </summary>
-        private static Color[] szin = new Color[10] { Color.Red, Color.DarkBlue, Color.Green, Color.Yellow, Color.Orange,
+        private static Color[] szin = new Color[MAXSZINEK] { Color.Red, Color.DarkBlue, Color.Green, Color.Yellow, Color.Orange,
                                                       Color.Magenta, Color.Cyan, Color.LightGreen, Color.LightBlue, Color.BlueViolet };
         //***********************************************************
         // Konstruktor
@@ -254,24 +254,24 @@ namespace MasterMind
         /// Only the first lukdb entries are used, and they hold distinct colour numbers below
         /// szindb.
         /// </summary>
-        private int[] feladat = new int[10]; //a kitalálandó színek sorszámai
+        private int[] feladat = new int[MAXSZINEK]; //a kitalálandó színek sorszámai
         //***********************************************************
         // Ablak méretének változásakor a rajz helyét újraszámolom
         private void Form1_SizeChanged(object sender, EventArgs e)
         {
             //Az ablak legalább olyan széles legyen, hogy a gombok elférjenek
-            int bely = buttonParameterek.Location.X + buttonParameterek.Size.Width;
-            if (this.ClientRectangle.Width < bely)
+            int legkisebb = buttonParameterek.Location.X + buttonParameterek.Size.Width;
+            if (this.ClientRectangle.Width < legkisebb)
             {
-                // Width minus client width is the border, so this makes the client exactly bely
-                // wide. Setting Width raises SizeChanged again.
-                this.Width = bely + this.Width - this.ClientRectangle.Width;
+                // Width minus client width is the border, so this makes the client exactly
+                // legkisebb wide. Setting Width raises SizeChanged again.
+                this.Width = legkisebb + this.Width - this.ClientRectangle.Width;
             }
             //Legkisebb magasság
-            bely = 55 + 200;
-            if (this.ClientRectangle.Height < bely)
+            legkisebb = 55 + 200;
+            if (this.ClientRectangle.Height < legkisebb)
             {
-                this.Height = bely + this.Height - this.ClientRectangle.Height;
+                this.Height = legkisebb + this.Height - this.ClientRectangle.Height;
             }
             //Lyukméret újraszámolása
             atmeretez();
@@ -345,12 +345,12 @@ namespace MasterMind
             }
             //Értékelés maga
             int helyen = 0;
-            int nemhajoHelyen = 0;
+            int nemJoHelyen = 0;
             i = 0;
             // The secret holds distinct colours, so each secret position adds to at most one of
-            // the two counts: to helyen when the guess has its colour there, else to nemhajoHelyen
+            // the two counts: to helyen when the guess has its colour there, else to nemJoHelyen
             // when the guess has it elsewhere. For example, secret 0,1,2,3 and guess 1,0,2,5 give
-            // helyen 1 and nemhajoHelyen 2, and guess 0,0,0,5 gives helyen 1 and nemhajoHelyen 0.
+            // helyen 1 and nemJoHelyen 2, and guess 0,0,0,5 gives helyen 1 and nemJoHelyen 0.
             for (; i < lukdb; i++)
             {
                 //Ha itt van azonos
@@ -363,7 +363,7 @@ namespace MasterMind
                 {
                     if (kitalalo[i] != feladat[i] && kitalalo[j] == feladat[i])
                     {
-                        nemhajoHelyen++;
+                        nemJoHelyen++;
                         //Egy egyezés elég
                         break;
                     }
@@ -378,7 +378,7 @@ namespace MasterMind
                 sorok[sordb - 1 - ertekeltSorok].ertekeloLukak[i].ertekelo = ertekeloTipus.helisok; //azonos helyen lévők
             }
             i = 0;
-            for (; i < nemhajoHelyen; i++)
+            for (; i < nemJoHelyen; i++)
             {   //csak másik helyen egyezőek
                 sorok[sordb - 1 - ertekeltSorok].ertekeloLukak[i+helyen].ertekelo = ertekeloTipus.szinok; //így ez azonos helyen lévők után következik
             }
@@ -407,9 +407,9 @@ namespace MasterMind
         {
             ertekeltSorok = 0;
 
-            foreach (var soy in sorok)
+            foreach (var sor in sorok)
             {
-                soy.Alapba();
+                sor.Alapba();
             }
             //Új feladat, különböző színekkel
             Random r = new Random();
