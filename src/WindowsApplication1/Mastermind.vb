@@ -8,7 +8,7 @@ Public Class Mastermind
     ''' Zero means no code has been set yet; otherwise it is the row now being guessed, counted from
     ''' 1.
     ''' </summary>
-    Dim buurten As Integer
+    Dim beurt As Integer
     Dim button As Integer
     Dim knopkleur(41) As Integer
     Dim Code(5) As UInteger
@@ -16,10 +16,10 @@ Public Class Mastermind
     Private Sub GO_Click(sender As System.Object, e As System.EventArgs) Handles GO.Click
         Dim Test(5) As Integer
         Dim rij, kolom, aantal, zwart, wit As Integer
-        If buurten >= 1 Then
+        If beurt >= 1 Then
             ' This is the row's first peg; for example, row 3 starts at button 9 and ends at
             ' button 12.
-            rij = ((buurten - 1) * 4) + 1
+            rij = ((beurt - 1) * 4) + 1
             zwart = 0
             wit = 0
             Test(1) = knopkleur(rij)
@@ -72,7 +72,7 @@ Public Class Mastermind
                 ' Making the form taller brings the cmdC row into view, since it sits below the
                 ' area shown at height 541.
                 Me.Height = 591
-                cmdnew.Text = "Code Broken!"
+                cmdNew.Text = "Code Broken!"
                 Exit Sub
             End If
 
@@ -82,7 +82,7 @@ Public Class Mastermind
             Next aantal
 
             ' The tenth row was the last: the game is over and the code is shown.
-            If buurten = 10 Then
+            If beurt = 10 Then
                 Me.Height = 591
                 Exit Sub
             End If
@@ -93,7 +93,7 @@ Public Class Mastermind
                 Me.Controls.Item("button" & aantal).Enabled = True
             Next aantal
 
-            buurten = buurten + 1
+            beurt = beurt + 1
         Else
 
             '1st time procedure- set up the puzzle - the user doesn't know colours in code
@@ -127,7 +127,7 @@ Public Class Mastermind
                 Me.Controls.Item("button" & aantal).Enabled = True
             Next aantal
 
-            buurten = buurten + 1
+            beurt = beurt + 1
 
         End If
     End Sub
@@ -137,7 +137,7 @@ Public Class Mastermind
     ''' drawn, does it start a game, so a return to the window keeps the game.
     ''' </summary>
     Private Sub Mastermind_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
-        If buurten > 0 Then Exit Sub
+        If beurt > 0 Then Exit Sub
         NewGame()
         GO.PerformClick()
     End Sub
@@ -149,7 +149,7 @@ Public Class Mastermind
         ptrnaam = CType(sender, System.Windows.Forms.Button).Name
         ' This strips "Button" and leaves the peg number.
         ptrnaam = ptrnaam.Remove(0, 6)
-        button = CInt(Int(CObj(ptrnaam)))
+        button = CInt(ptrnaam)
 
         ' Gray matches none of these, so a peg's first click gives Blue.
         If Me.Controls.Item("button" & button).BackColor = Color.FromName(Colours(0)) Then pkleurgetal = 0
@@ -186,7 +186,7 @@ Public Class Mastermind
 
     End Sub
 
-    Private Sub cmdNew_Click(sender As System.Object, e As System.EventArgs) Handles cmdnew.Click
+    Private Sub cmdNew_Click(sender As System.Object, e As System.EventArgs) Handles cmdNew.Click
         NewGame()
         GO.PerformClick()
     End Sub
@@ -194,9 +194,9 @@ Public Class Mastermind
     Function NewGame()
         Dim rij As Integer
         ' With this at zero, the next GO draws a new code.
-        buurten = 0
+        beurt = 0
         Me.Height = 541
-        cmdnew.Text = "New Game..."
+        cmdNew.Text = "New Game..."
         For rij = 1 To 40
             Me.Controls.Item("button" & rij).Visible = False
             Me.Controls.Item("button" & rij).Enabled = False
