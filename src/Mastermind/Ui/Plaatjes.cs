@@ -53,7 +53,7 @@ namespace Mastermind.Ui
             // to the target size, in whole blocks when it is one tile in size.
             if (bron.Width == bD && bron.Height == hD) uit = bron;
             else if (bron.Width > bD) uit = Verkleind(bron, bD, hD);
-            else uit = Blokjes(bron, schaal);
+            else uit = Blokjes(bron, bD, hD);
             Geschaald[(naam, schaal, wijze)] = uit;
             return uit;
         }
@@ -145,13 +145,13 @@ namespace Mastermind.Ui
             g.DrawImage(wat, new Rectangle(x, y, wat.Width, wat.Height), 0, 0, wat.Width, wat.Height, GraphicsUnit.Pixel);
         }
 
-        private static Bitmap Blokjes(Bitmap bron, int schaal)
+        private static Bitmap Blokjes(Bitmap bron, int breed, int hoog)
         {
-            var uit = new Bitmap(TegelBreed * schaal, TegelHoog * schaal, PixelFormat.Format32bppPArgb);
+            var uit = new Bitmap(breed, hoog, PixelFormat.Format32bppPArgb);
             using var g = Graphics.FromImage(uit);
             g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor;
             // Half offset with nearest neighbour turns each pixel of a one-tile source into an
-            // exact schaal×schaal block, with no half-pixel shift at the edges.
+            // exact square block of the scale, with no half-pixel shift at the edges.
             g.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.Half;
             g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.None;
             g.DrawImage(bron, 0, 0, uit.Width, uit.Height);
